@@ -45,6 +45,8 @@ Partial Public Class frmLogin
         If Not keySerductSQL Is Nothing Then
 
             UrlValueNames = keySerductSQL.GetValueNames
+            ' Slots in name order, url1 to url5, whatever order the registry gives them in.
+            Array.Sort(UrlValueNames)
 
             For iCnt = 0 To UBound(UrlValueNames)
                 If keySerductSQL.GetValue(UrlValueNames(iCnt)) <> "" Then
@@ -131,6 +133,7 @@ Partial Public Class frmLogin
         End If
 
         UrlValueNames = keySerductSQL.GetValueNames
+        Array.Sort(UrlValueNames)
 
         For iCnt = 0 To UBound(UrlValueNames)
             ' Exact, case-sensitive match. A URL already stored is not saved again; it is only

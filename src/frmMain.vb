@@ -675,11 +675,11 @@ Partial Public Class frmMain
     ''' the counter does not move. The first window is always numbered 1, whatever DontAdd is.
     ''' </summary>
     Private Sub DisplaySQLEditorForm(Optional ByVal DontAdd As Boolean = False)
-        Dim frm As Agora.Serduct.SQL.frmSQLEditor
+        Dim frm As frmSQLEditor
         Dim index As Integer
 
         Try
-            frm = New Agora.Serduct.SQL.frmSQLEditor(clsCommon)
+            frm = New frmSQLEditor(clsCommon)
             System.Windows.Forms.Application.UseWaitCursor = True
             System.Windows.Forms.Application.DoEvents()
             clsCommon.poAgora.Culture.TransWindowsForm(frm)

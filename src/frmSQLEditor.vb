@@ -15,11 +15,12 @@ Public Class frmSQLEditor
         ' Runs after InitializeComponent so the controls exist to translate.
         clsCommon.poAgora.Culture.TransWindowsControls(Me.Controls)
         'Add any initialization after the InitializeComponent() call
+        frmSQLEditor_Enter(Me, EventArgs.Empty)
 
     End Sub
 
-    Private Sub frmSQLEditor_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
-        clsCommon.pSQLEditorFormControls = Me.Controls
+    Private Sub frmSQLEditor_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
+        clsCommon.pSQLEditorFormControls = Me.UcsqlEditor1.Controls
         clsCommon.pSQLEditorForm = Me
 
     End Sub
