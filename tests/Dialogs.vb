@@ -36,11 +36,11 @@ Friend Class Dialogs
         Dim field As FieldInfo = f.GetType().GetField("buttons", Hidden)
         If field IsNot Nothing Then
             CType(field.GetValue(f), Button())(0).PerformClick()
-        ElseIf f.GetType().GetField("owner", Hidden) IsNot Nothing Then
+        ElseIf f.GetType().Name = "DialogForm" Then
             Dim dialog As FileDialog = f.GetType().GetField("owner", Hidden).GetValue(f)
             Dim box As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog)
             Seen.Add(box.Text)
-            Dim reply As String = Answers.Dequeue()
+            Dim reply As String = NextAnswer()
             If reply Is Nothing Then
                 CType(GetType(FileDialog).GetField("cancelButton", Hidden).GetValue(dialog), Button).PerformClick()
             Else
@@ -50,7 +50,7 @@ Friend Class Dialogs
         Else
             Dim input As Control = AllControls(f).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
             Dim reply As String = Nothing
-            If input IsNot Nothing Then reply = Answers.Dequeue()
+            If input IsNot Nothing Then reply = NextAnswer()
             If reply IsNot Nothing Then
                 input.Text = reply
                 AllControls(f).OfType(Of Button).First(Function(b) b Is f.AcceptButton OrElse b.DialogResult = DialogResult.OK).PerformClick()
@@ -61,6 +61,10 @@ Friend Class Dialogs
             End If
         End If
     End Sub
+
+    Private Function NextAnswer() As String
+        Return If(Answers.Count > 0, Answers.Dequeue(), Nothing)
+    End Function
 
     Private Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))

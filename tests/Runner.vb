@@ -8,7 +8,7 @@ Module Runner
         Dim passed As Integer = 0, failed As Integer = 0
         For Each t As Type In GetType(Runner).Assembly.GetTypes().Where(Function(x) x.Name.EndsWith("Tests"))
             For Each m As MethodInfo In t.GetMethods(BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
-                If args.Length > 0 AndAlso Not m.Name.Contains(args(0)) Then Continue For
+                If args.Length > 0 AndAlso Not (t.Name & "." & m.Name).Contains(args(0)) Then Continue For
                 Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Vision\SerductSQL", False)
                 Try
                     m.Invoke(Activator.CreateInstance(t), Nothing)
