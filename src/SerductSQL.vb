@@ -298,6 +298,7 @@ Namespace Global.Agora.Serduct.SQL
             SplitContainer1.Orientation = Orientation.Horizontal
             RichTextBox1.Dock = DockStyle.Fill
             RichTextBox1.Font = New Font(FontFamily.GenericMonospace, 10)
+            RichTextBox1.HideSelection = False
             FpSpread1.Dock = DockStyle.Fill
             SplitContainer1.Panel1.Controls.Add(RichTextBox1)
             SplitContainer1.Panel2.Controls.Add(FpSpread1)

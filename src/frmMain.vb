@@ -899,6 +899,9 @@ Partial Public Class frmMain
                 ClkItem = CType(e.ClickedItem, System.Windows.Forms.ToolStripMenuItem)
                 ClearUpCheckedItemsInWindowsMenu()
                 ClkItem.Checked = True
+                ' Activating the window rebuilt the menu, so ClkItem is no longer in it: rebuild it
+                ' again with the active window checked.
+                RecreateWindowMenu()
             End If
         Catch ex As Exception
             MsgBox(Err.Description)

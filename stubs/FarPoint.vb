@@ -1,7 +1,6 @@
 ' Stand-in for the FarPoint Spread grid, which can't be had here. FpSpread shows a DataTable (its
 ' DataSource); SaveExcel hands on to NPOI for a real .xls; Save writes the sheet as XML; PrintSheet
-' renders the sheet's pages to a print preview, as there is no printer here.
-Imports System.Drawing.Printing
+' renders the sheet's pages as images in a print preview, as there is no printer here.
 Imports System.IO
 Imports NPOI.HSSF.UserModel
 
@@ -61,23 +60,31 @@ Namespace FarPoint.Win.Spread
             Return True
         End Function
 
-        ''' <summary>Renders the sheet's rows as pages in a print preview.</summary>
+        ''' <summary>
+        ''' Renders the sheet's rows as page images (letter size at 100 dpi, the column names atop each
+        ''' page) and shows them in a print preview; there is no printer here.
+        ''' </summary>
         Public Sub PrintSheet(ByVal sheet As Integer)
-            Dim doc As New PrintDocument
+            Dim pages As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
             Dim nextRow As Integer = 0
-            AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
-                                          Dim y As Single = e.MarginBounds.Top
-                                          Dim lineHeight As Single = Font.GetHeight(e.Graphics)
-                                          e.Graphics.DrawString(String.Join(vbTab, ActiveSheet.RowText(-1)), Font, Brushes.Black, e.MarginBounds.Left, y)
-                                          While nextRow < Table.Rows.Count AndAlso y + 2 * lineHeight < e.MarginBounds.Bottom
-                                              y += lineHeight
-                                              e.Graphics.DrawString(String.Join(vbTab, ActiveSheet.RowText(nextRow)), Font, Brushes.Black, e.MarginBounds.Left, y)
-                                              nextRow += 1
-                                          End While
-                                          e.HasMorePages = nextRow < Table.Rows.Count
-                                      End Sub
-            Using preview As New PrintPreviewDialog
-                preview.Document = doc
+            Do
+                Dim page As New Bitmap(850, 1100)
+                Using g As Graphics = Graphics.FromImage(page)
+                    g.Clear(Color.White)
+                    Dim y As Single = 100
+                    For Each line As String() In {ActiveSheet.RowText(-1)}.Concat(Enumerable.Range(nextRow, Table.Rows.Count - nextRow).Select(Function(r) ActiveSheet.RowText(r)))
+                        If y > 1000 Then Exit For
+                        For c As Integer = 0 To line.Length - 1
+                            g.DrawString(line(c), Font, Brushes.Black, 100 + 130 * c, y)
+                        Next
+                        If y > 100 Then nextRow += 1
+                        y += Font.GetHeight(g) + 4
+                    Next
+                End Using
+                pages.Controls.Add(New PictureBox With {.Image = page, .SizeMode = PictureBoxSizeMode.AutoSize})
+            Loop While nextRow < Table.Rows.Count
+            Using preview As New Form With {.Text = "Print preview", .Size = New Size(900, 700)}
+                preview.Controls.Add(pages)
                 preview.ShowDialog()
             End Using
         End Sub
