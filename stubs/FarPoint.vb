@@ -25,7 +25,7 @@ Namespace FarPoint.Win.Spread
 
         Friend ReadOnly Property Table() As DataTable
             Get
-                Return IIf(TypeOf DataSource Is DataTable, DataSource, New DataTable("Sheet1"))
+                Return If(TryCast(DataSource, DataTable), New DataTable("Sheet1"))
             End Get
         End Property
 
@@ -104,7 +104,7 @@ Namespace FarPoint.Win.Spread
             Dim table As DataTable = Spread.Table
             Dim cells(table.Columns.Count - 1) As String
             For c As Integer = 0 To cells.Length - 1
-                cells(c) = IIf(index < 0, table.Columns(c).ColumnName, Convert.ToString(table.Rows(index)(c)))
+                cells(c) = If(index < 0, table.Columns(c).ColumnName, Convert.ToString(table.Rows(index)(c)))
             Next
             Return cells
         End Function

@@ -27,7 +27,11 @@ Friend Class Dialogs
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Visible AndAlso f.Modal AndAlso Answered.Add(f) Then f.BeginInvoke(New Action(Sub() Answer(f)))
+            If f.Visible AndAlso f.Modal AndAlso Answered.Add(f) Then
+                ' A file dialog's form is shown again for the next dialog.
+                AddHandler f.VisibleChanged, Sub() Answered.Remove(f)
+                f.BeginInvoke(New Action(Sub() Answer(f)))
+            End If
         Next
     End Sub
 
@@ -76,6 +80,7 @@ Friend Class Dialogs
         If message IsNot Nothing Then parts.Add(message.GetValue(f))
         For Each c As Control In AllControls(f)
             If TypeOf c Is Label Then parts.Add(c.Text)
+            If TypeOf c Is PictureBox Then parts.Add("page")
             If TypeOf c Is DataGridView Then
                 For Each row As DataGridViewRow In CType(c, DataGridView).Rows
                     parts.Add(String.Join(" ", row.Cells.Cast(Of DataGridViewCell).Select(Function(cell) Convert.ToString(cell.Value))))
