@@ -273,11 +273,18 @@ Namespace Global.Agora.Serduct.SQL
 
         ''' <summary>A query editor in a window of its own, over the same connection.</summary>
         Public Sub StartClassicQueryView()
+            Dim main As Form = pSQLEditorForm.MdiParent
             Dim frm As New Agora.Serduct.Application.frmSQLEditor(Me)
             Dim bar As New ToolStrip
             frm.Text = poAgora.Culture.TransMes("@CLASSIC_QUERY")
             bar.Items.Add(poAgora.Culture.TransMes("@SQL_EXEC_QUERY"), Nothing, Sub() ExecuteSQL())
             frm.Controls.Add(bar)
+            ' Leaving it makes the main window's active editor the one that its menus act on again.
+            AddHandler frm.Deactivate, Sub()
+                                           If main.ActiveMdiChild Is Nothing Then Exit Sub
+                                           pSQLEditorForm = main.ActiveMdiChild
+                                           pSQLEditorFormControls = CType(pSQLEditorForm, Agora.Serduct.Application.frmSQLEditor).UcsqlEditor1.Controls
+                                       End Sub
             frm.Show()
         End Sub
 
