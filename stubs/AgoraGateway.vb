@@ -27,11 +27,16 @@ Namespace Agora.Gateway
             End If
             Engine = New SqliteConnection("Data Source=:memory:")
             Engine.Open()
-            Using cmd As New SqliteCommand(File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(AgoraGateway).Assembly.Location), "serducts.sql")), Engine)
+            Using cmd As New SqliteCommand(File.ReadAllText(DataFile("serducts.sql")), Engine)
                 cmd.ExecuteNonQuery()
             End Using
             Url = address
         End Sub
+
+        ''' <summary>A data file that ships beside this assembly.</summary>
+        Friend Shared Function DataFile(ByVal name As String) As String
+            Return Path.Combine(Path.GetDirectoryName(GetType(AgoraGateway).Assembly.Location), name)
+        End Function
 
         Public Sub Logon(ByVal userIdParam As String, ByVal password As String)
             If Engine Is Nothing Then Throw New ApplicationException(Culture.TransMes("@NOT_CONNECTED"))
@@ -79,7 +84,7 @@ Namespace Agora.Gateway
         Public Function TransMes(ByVal key As String, ByVal ParamArray args() As Object) As String
             If Messages Is Nothing Then
                 Messages = New Dictionary(Of String, String)
-                For Each line As String In File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Culture).Assembly.Location), "messages.txt"))
+                For Each line As String In File.ReadAllLines(AgoraGateway.DataFile("messages.txt"))
                     If line.Contains("=") Then Messages(line.Substring(0, line.IndexOf("="))) = line.Substring(line.IndexOf("=") + 1)
                 Next
             End If
