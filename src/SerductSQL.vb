@@ -80,8 +80,10 @@ Namespace Global.Agora.Serduct.SQL
 
 #Region " Settings kept in the registry "
 
+        Private Const SettingsKey As String = "HKEY_CURRENT_USER\Software\Vision\SerductSQL\"
+
         Private Function GetSetting(ByVal name As String) As Boolean
-            Return CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\Vision\SerductSQL\" & name, "", "False")) = "True"
+            Return CStr(Registry.GetValue(SettingsKey & name, "", "False")) = "True"
         End Function
 
         Public Property pHideCodePath() As Boolean
@@ -89,7 +91,7 @@ Namespace Global.Agora.Serduct.SQL
                 Return GetSetting("HideCodePath")
             End Get
             Set(ByVal value As Boolean)
-                Registry.SetValue("HKEY_CURRENT_USER\Software\Vision\SerductSQL\HideCodePath", "", CStr(value))
+                Registry.SetValue(SettingsKey & "HideCodePath", "", CStr(value))
             End Set
         End Property
 
@@ -98,7 +100,7 @@ Namespace Global.Agora.Serduct.SQL
                 Return GetSetting("HidePropPane")
             End Get
             Set(ByVal value As Boolean)
-                Registry.SetValue("HKEY_CURRENT_USER\Software\Vision\SerductSQL\HidePropPane", "", CStr(value))
+                Registry.SetValue(SettingsKey & "HidePropPane", "", CStr(value))
             End Set
         End Property
 
