@@ -69,8 +69,8 @@ Partial Public Class frmMain
 #Region " Startup Functions "
 
     ''' <summary>
-    ''' Returns False when the login dialog is cancelled or the logon fails; frmMain_Load then
-    ''' disposes the form.
+    ''' Returns False when the login dialog is cancelled, the logon fails or either throws (the
+    ''' error is shown); frmMain_Load then disposes the form.
     ''' </summary>
     Public Function StartConnection() As Boolean
 
@@ -93,7 +93,8 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Serduct SQL")
+            StartConnection = False
         End Try
 
     End Function
@@ -583,7 +584,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' In app mode the login runs before anything else. A failed or cancelled login disposes the
-    ''' form before any data is loaded.
+    ''' form before any data is loaded. A later step that fails shows its error.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -664,8 +665,10 @@ Partial Public Class frmMain
         Catch ex As Exception
             System.Windows.Forms.Application.UseWaitCursor = False
             System.Windows.Forms.Application.DoEvents()
-
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Serduct SQL")
+            ' Standalone the program ends, as after a failed login; embedded, OK and Cancel still
+            ' answer the host.
+            If IsAppMode Then Me.Dispose()
         End Try
 
     End Sub

@@ -20,8 +20,11 @@ Public Class EmbeddedTests
 
     Public Sub LogonTakesCredentialsOrTheHostsOwnGateway()
         Using dialogs As New Dialogs()
-            Check(Not New frmMain(False, "", App).AgoraLogon("LocalClient", "", "", "en"), "an empty user id is refused")
+            Dim refused As New frmMain(False, "", App)
+            Check(Not refused.AgoraLogon("LocalClient", "", "", "en"), "an empty user id is refused")
             Check(dialogs.SeenText.Contains("Logon refused"), dialogs.SeenText)
+            refused.Show()
+            Check(dialogs.SeenText.Contains("Not connected."), "shown all the same: the error is shown")
             Dim gateway As New AgoraGateway
             gateway.Connect("LocalClient")
             gateway.Logon("host", "")
