@@ -71,7 +71,9 @@ Partial Public Class frmLogin
                 End If
             Next
 
+            keySerductSQL.Close()
         End If
+        If Not keyLastUrlAdded Is Nothing Then keyLastUrlAdded.Close()
 
     End Sub
 
@@ -94,7 +96,7 @@ Partial Public Class frmLogin
         ' Creates the key chain one level at a time, each parent opened writable.
         If keyVision Is Nothing Then
             keyVision = My.Computer.Registry.CurrentUser.OpenSubKey("Software", True)
-            keyVision.CreateSubKey("Vision")
+            keyVision.CreateSubKey("Vision").Close()
             keyVision.Close()
         End If
         keyVision.Close()
@@ -105,13 +107,13 @@ Partial Public Class frmLogin
         If keySerductSQL Is Nothing Then
             keySerductSQL = _
                 My.Computer.Registry.CurrentUser.OpenSubKey("Software\Vision", True)
-            keySerductSQL.CreateSubKey("SerductSQL")
+            keySerductSQL.CreateSubKey("SerductSQL").Close()
             keySerductSQL.Close()
             keySerductSQL = _
                 My.Computer.Registry.CurrentUser.OpenSubKey("Software\Vision\SerductSQL", True)
-            keySerductSQL.CreateSubKey("LastUrlAdded")
-            keySerductSQL.CreateSubKey("HideCodePath")
-            keySerductSQL.CreateSubKey("HidePropPane")
+            keySerductSQL.CreateSubKey("LastUrlAdded").Close()
+            keySerductSQL.CreateSubKey("HideCodePath").Close()
+            keySerductSQL.CreateSubKey("HidePropPane").Close()
         End If
         ' Fewer than five values: writes url1 to url5 as empty strings, blanking any already
         ' there. The empty-slot search below relies on these slots.
@@ -127,7 +129,7 @@ Partial Public Class frmLogin
            My.Computer.Registry.CurrentUser.OpenSubKey("Software\Vision\SerductSQL\LastUrlAdded", True)
 
         If keyLastUrlAdded Is Nothing Then
-            keySerductSQL.CreateSubKey("LastUrlAdded")
+            keySerductSQL.CreateSubKey("LastUrlAdded").Close()
             keyLastUrlAdded = _
            My.Computer.Registry.CurrentUser.OpenSubKey("Software\Vision\SerductSQL\LastUrlAdded", True)
         End If
@@ -184,6 +186,7 @@ Partial Public Class frmLogin
 
         End If
 
+        keyLastUrlAdded.Close()
         keySerductSQL.Close()
 
     End Sub
@@ -214,7 +217,10 @@ Partial Public Class frmLogin
             Me.Close()
 
         Catch ex As Exception
-
+            ' As when the connect fails: the reason is shown and the dialog ends with Cancel.
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Serduct SQL")
+            Me.DialogResult = DialogResult.Cancel
         End Try
 
     End Sub
