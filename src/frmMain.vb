@@ -215,15 +215,21 @@ Partial Public Class frmMain
                         ' loaded into it.
                         rtb = Me.GetActiveCtrl("editcontrol")
                         rtb.LoadFile(.FileName, RichTextBoxStreamType.PlainText)
+                        ' A file that could not be read is reported, and the title is left alone.
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct Sql") : Err.Clear() : Exit Sub
                         clsCommon.pSQLEditorForm.Text = .FileName
                     End If
                 End With
                 ' The Window menu lists windows by title, and the title may have changed.
                 RecreateWindowMenu()
 
-            ' Save shows no dialog. The file name comes from the editor window title, which is the
-            ' full path for a window opened from disk.
+            ' Save shows no dialog for a window opened from disk or saved before: the file name
+            ' comes from its title, which is then the full path. An untitled window is saved as.
             Case "EDITCTRL_SAVE"
+                If Not IO.Path.IsPathRooted(clsCommon.pSQLEditorForm.Text) Then
+                    MainMenuItemClick("EDITCTRL_SAVEAS")
+                    Exit Sub
+                End If
                 With SaveFileDialog1
                     .FileName = clsCommon.pSQLEditorForm.Text
                     .Filter = "Serduct Sql (*.sql)|*.sql"
@@ -234,10 +240,12 @@ Partial Public Class frmMain
                     If .CheckFileExists Then
                         If MsgBox(clsCommon.poAgora.Culture.TransMes("@FILE_EXISTS_OW", .FileName), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Serduct Sql") = MsgBoxResult.Yes Then
                             rtb.SaveFile(.FileName)
+                            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct Sql") : Err.Clear() : Exit Sub
                             clsCommon.pSQLEditorForm.Text = .FileName
                         End If
                     Else
                         rtb.SaveFile(.FileName, RichTextBoxStreamType.PlainText)
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct Sql") : Err.Clear() : Exit Sub
                         clsCommon.pSQLEditorForm.Text = .FileName
                     End If
                 End With
@@ -245,7 +253,7 @@ Partial Public Class frmMain
 
             Case "EDITCTRL_SAVEAS"
                 With SaveFileDialog1
-                    .FileName = clsCommon.pSQLEditorForm.Text & ".sql"
+                    .FileName = IO.Path.ChangeExtension(clsCommon.pSQLEditorForm.Text, ".sql")
                     .Filter = "Serduct Sql (*.sql)|*.sql"
                     If SaveFileDialog1.ShowDialog(Me) = DialogResult.OK Then
                         If Not .CheckPathExists Then
@@ -255,10 +263,12 @@ Partial Public Class frmMain
                         If .CheckFileExists Then
                             If MsgBox(clsCommon.poAgora.Culture.TransMes("@FILE_EXISTS_OW", .FileName), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Serduct Sql") = MsgBoxResult.Yes Then
                                 rtb.SaveFile(.FileName)
+                                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct Sql") : Err.Clear() : Exit Sub
                                 clsCommon.pSQLEditorForm.Text = .FileName
                             End If
                         Else
                             rtb.SaveFile(.FileName, RichTextBoxStreamType.PlainText)
+                            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct Sql") : Err.Clear() : Exit Sub
                             clsCommon.pSQLEditorForm.Text = .FileName
                         End If
                     End If
@@ -295,14 +305,15 @@ Partial Public Class frmMain
                             End If
                         Else
                             fp.SaveExcel(.FileName, FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered)
-                            ' Only the new-file branch checks for an error. Under Resume Next a
-                            ' failed save leaves Err.Number set, and 5 is reported as the file
-                            ' already being open. Err is then cleared.
+                            ' Under Resume Next a failed save leaves Err.Number set, and 5 is
+                            ' reported as the file already being open. Err is then cleared; any
+                            ' other error is reported below with its own description.
                             If Err.Number = 5 Then
                                 MsgBox(clsCommon.poAgora.Culture.TransMes("@ALREADY_OPEN", .FileName), MsgBoxStyle.Exclamation, "Serduct SQL")
                                 Err.Clear()
                             End If
                         End If
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct SQL") : Err.Clear()
                     End If
                 End With
 
@@ -326,6 +337,7 @@ Partial Public Class frmMain
                                 Err.Clear()
                             End If
                         End If
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct SQL") : Err.Clear()
                     End If
                 End With
 
@@ -349,6 +361,7 @@ Partial Public Class frmMain
                                 Err.Clear()
                             End If
                         End If
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Serduct SQL") : Err.Clear()
                     End If
                 End With
 

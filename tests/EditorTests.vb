@@ -44,14 +44,21 @@ Public Class EditorTests
         Editor(main).RichTextBox1.Text = "SELECT 1"
         main.mnuFileSave.PerformClick()
         Check(IO.File.ReadAllText(file) = "SELECT 1", "saved to the path in its title")
+        Using lock As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.None), dialogs As New Dialogs(file)
+            main.mnuFileSave.PerformClick()
+            main.mnuFileOpen.PerformClick()
+            Check(dialogs.Seen.Where(Function(s) s.StartsWith("Serduct Sql") AndAlso s.Contains(file)).Count() = 2 AndAlso main.ActiveMdiChild.Text <> file, "a locked file: save and open say so, no window titled with it: " & dialogs.SeenText)
+        End Using
         main.mnuFileNewQuery.PerformClick()
         Editor(main).RichTextBox1.Text = "SELECT 2"
-        Dim copy As String = Path.Combine(folder, "copy.sql")
-        Using dialogs As New Dialogs(copy)
+        Dim copy As String = Path.Combine(folder, "copy.sql"), other As String = Path.Combine(folder, "other.sql")
+        Using dialogs As New Dialogs(copy, other)
+            main.mnuFileSave.PerformClick()
+            Check(dialogs.Seen(1) = "Untitled - 2.sql", "an untitled window is saved as: proposes the title + .sql: " & dialogs.SeenText)
+            Check(IO.File.ReadAllText(copy) = "SELECT 2" AndAlso main.ActiveMdiChild.Text = copy, "written, and the title is its path")
             main.mnuFileSaveAs.PerformClick()
-            Check(dialogs.Seen(1) = "Untitled - 2.sql", "proposes the title + .sql: " & dialogs.SeenText)
         End Using
-        Check(IO.File.ReadAllText(copy) = "SELECT 2" AndAlso main.ActiveMdiChild.Text = copy, "written, and the title is its path")
+        Check(IO.File.ReadAllText(other) = "SELECT 2" AndAlso main.ActiveMdiChild.Text = other, "Save As writes another file")
     End Sub
 
     Public Sub ExecuteShowsEachWindowsRowsAndAnEngineErrorKeepsTheGrid()

@@ -37,6 +37,10 @@ Public Class OutputTests
             Check(sheet.GetRow(0).GetCell(0).StringCellValue = "ORDER_ID" AndAlso sheet.GetRow(0).GetCell(1).StringCellValue = "AMOUNT", "column names")
             Check(sheet.LastRowNum = 3 AndAlso sheet.GetRow(3).GetCell(0).NumericCellValue = 12 AndAlso sheet.GetRow(1).GetCell(1).NumericCellValue = 250.5, "every row")
         End Using
+        Using lock As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.None), dialogs As New Dialogs(file)
+            main.mnuOutputXL.PerformClick()
+            Check(dialogs.Seen.Last().StartsWith("Serduct SQL") AndAlso dialogs.Seen.Last().Contains(file), "a locked file: the error is shown: " & dialogs.SeenText)
+        End Using
     End Sub
 
     Public Sub XmlAndHtmlExportsWriteTheRows()
