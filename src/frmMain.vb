@@ -352,10 +352,10 @@ Partial Public Class frmMain
                         End If
                         If .CheckFileExists Then
                             If MsgBox(clsCommon.poAgora.Culture.TransMes("@FILE_EXISTS_OW", .FileName), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Serduct Sql") = MsgBoxResult.Yes Then
-                                fp.Save(.FileName, False)
+                                fp.ActiveSheet.SaveHtml(.FileName)
                             End If
                         Else
-                            fp.Save(.FileName, False)
+                            fp.ActiveSheet.SaveHtml(.FileName)
                             If Err.Number = 5 Then
                                 MsgBox(clsCommon.poAgora.Culture.TransMes("@ALREADY_OPEN", .FileName), MsgBoxStyle.Exclamation, "Serduct SQL")
                                 Err.Clear()

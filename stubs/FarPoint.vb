@@ -1,6 +1,7 @@
 ' Stand-in for the FarPoint Spread grid, which can't be had here. FpSpread shows a DataTable (its
-' DataSource); SaveExcel hands on to NPOI for a real .xls; Save writes the sheet as XML; PrintSheet
-' renders the sheet's pages as images in a print preview, as there is no printer here.
+' DataSource); SaveExcel hands on to NPOI for a real .xls; Save writes the sheet as XML and SaveHtml as
+' an HTML table; PrintSheet renders the sheet's pages as images in a print preview, as there is no
+' printer here.
 Imports System.IO
 Imports NPOI.HSSF.UserModel
 
@@ -107,6 +108,17 @@ Namespace FarPoint.Win.Spread
                 cells(c) = If(index < 0, table.Columns(c).ColumnName, Convert.ToString(table.Rows(index)(c)))
             Next
             Return cells
+        End Function
+
+        ''' <summary>Writes the sheet as an HTML table: the column names, then the rows.</summary>
+        Public Function SaveHtml(ByVal fileName As String) As Boolean
+            Dim rows As New List(Of String)
+            For r As Integer = -1 To Spread.Table.Rows.Count - 1
+                Dim tag As String = IIf(r < 0, "th", "td")
+                rows.Add("<tr>" & String.Concat(RowText(r).Select(Function(cell) "<" & tag & ">" & Net.WebUtility.HtmlEncode(cell) & "</" & tag & ">")) & "</tr>")
+            Next
+            File.WriteAllText(fileName, "<html><body><table border=""1"">" & vbCrLf & String.Join(vbCrLf, rows) & vbCrLf & "</table></body></html>")
+            Return True
         End Function
 
         ''' <summary>Copies the cells to the clipboard as tab-separated text, one line a row.</summary>

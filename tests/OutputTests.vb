@@ -54,7 +54,7 @@ Public Class OutputTests
         Dim data As New DataSet
         data.ReadXml(xml)
         Check(String.Join(",", data.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("NAME"))) = "Acme,Brill,Corda", "the rows as XML")
-        Check(IO.File.ReadAllText(htm).Contains(">Brill</NAME>") AndAlso IO.File.ReadAllText(htm).Contains("<xs:schema"), "written by Save(file, False)")
+        Check(IO.File.ReadAllText(htm).Contains("<tr><th>NAME</th></tr>") AndAlso IO.File.ReadAllText(htm).Contains("<tr><td>Brill</td></tr>"), "the rows as an HTML table")
     End Sub
 
     Public Sub CopyPutsTheCellsOnTheClipboardTabSeparated()
