@@ -418,6 +418,7 @@ Partial Public Class frmMain
     Private Sub mnuHelpAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpAbout.Click
         Dim frm As New frmAbout(clsCommon)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub mnuViewLookupList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewLookupList.Click, ToolViewLookupList.Click
