@@ -1,4 +1,4 @@
-' Issue 4: query windows: new, open, save, execute, parameters, debug, edit, find, Window menu,
+' Query windows: new, open, save, execute, parameters, debug, edit, find, Window menu,
 ' classic window.
 Imports System.IO
 Imports Agora.Serduct.SQL

@@ -1,4 +1,4 @@
-' Issue 6: a host program embeds frmMain.
+' A host program embeds frmMain.
 Imports Agora.Gateway
 Imports Agora.Serduct.SQL
 

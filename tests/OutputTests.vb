@@ -1,4 +1,4 @@
-' Issue 5: print, Excel, XML, HTML and copy of the result grid.
+' Print, Excel, XML, HTML and copy of the result grid.
 Imports System.IO
 Imports NPOI.HSSF.UserModel
 

@@ -1,4 +1,4 @@
-' Issue 3: the Product list, query modes, code path, Property list, lookup list.
+' The Product list, query modes, code path, Property list, lookup list.
 Imports Microsoft.Win32
 Imports Agora.Serduct.SQL
 

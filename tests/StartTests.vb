@@ -1,4 +1,4 @@
-' Issue 2: connect, log on, the main window, About, Exit.
+' Connect, log on, the main window, About, Exit.
 Imports Microsoft.Win32
 Imports Agora.Serduct.SQL
 
