@@ -236,7 +236,7 @@ Partial Public Class frmLogin
 
     End Sub
 
-    Private Sub MainMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmLogin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         cmSessionEnd.Enabled = False
 
