@@ -16,7 +16,7 @@ Partial Public Class frmMain
     ''' </summary>
     Dim clsCommon As clsCommon = New clsCommon
     Dim LoginForm As Agora.Serduct.Application.frmLogin = New Agora.Serduct.Application.frmLogin(clsCommon)
-    Dim SQLEditorQuery As String
+    Dim LastUntitledTitle As String
     Dim SerductCode As String
     Public IsAppMode As Boolean
     Private HideForm As Boolean = False
@@ -121,7 +121,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Each call opens another editor window and advances the untitled counter kept in
-    ''' SQLEditorQuery.
+    ''' LastUntitledTitle.
     ''' </summary>
     Private Sub mnuFileNewQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewQuery.Click, ToolFileNewQuery.Click
 
@@ -704,17 +704,17 @@ Partial Public Class frmMain
             ' Make the new window a child of this form before showing it.
             frm.MdiParent = Me
             index = 0
-            If SQLEditorQuery = "" Then
+            If LastUntitledTitle = "" Then
                 frm.Text = clsCommon.poAgora.Culture.TransMes("@SHEET_UNTITLED") & " - 1"
-                SQLEditorQuery = frm.Text
+                LastUntitledTitle = frm.Text
             Else
                 If Not DontAdd Then
                     ' The number is whatever follows the first "- " in the previous title. For
                     ' "<sheet> - 3", Mid yields " 3", so the new title is "<sheet> - 4". If the
                     ' translated sheet name itself contains "- ", CInt fails and the window is
                     ' never shown.
-                    frm.Text = clsCommon.poAgora.Culture.TransMes("@SHEET_UNTITLED") & " - " & CInt(Mid(SQLEditorQuery, InStr(SQLEditorQuery, "- ") + 1, Len(SQLEditorQuery))) + 1
-                    SQLEditorQuery = frm.Text
+                    frm.Text = clsCommon.poAgora.Culture.TransMes("@SHEET_UNTITLED") & " - " & CInt(Mid(LastUntitledTitle, InStr(LastUntitledTitle, "- ") + 1, Len(LastUntitledTitle))) + 1
+                    LastUntitledTitle = frm.Text
                 End If
             End If
 
