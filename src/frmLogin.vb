@@ -33,8 +33,6 @@ Partial Public Class frmLogin
         Dim UrlValueNames() As String
         Dim keySerductSQL As RegistryKey
         Dim keyLastUrlAdded As RegistryKey
-        Dim bIsUrlInRegistry As Boolean = False
-        Dim sPrevUrlKeyName As String = ""
 
         keySerductSQL = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Vision\SerductSQL", _
                             False)
@@ -89,7 +87,6 @@ Partial Public Class frmLogin
         Dim keySerductSQL As RegistryKey
         Dim keyLastUrlAdded As RegistryKey
         Dim bIsUrlInRegistry As Boolean = False
-        Dim sPrevUrlKeyName As String = ""
         Dim sUrlKeyToAdd As String
 
         keyVision = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Vision")
@@ -158,7 +155,7 @@ Partial Public Class frmLogin
             ' "".
             If sUrlKeyToAdd <> "" Then
 
-                keySerductSQL.SetValue(sUrlKeyToAdd, cbWebServiceURL.Text.ToString)
+                keySerductSQL.SetValue(sUrlKeyToAdd, cbWebServiceURL.Text)
                 keyLastUrlAdded.SetValue("", sUrlKeyToAdd)
 
             Else
@@ -168,7 +165,7 @@ Partial Public Class frmLogin
                 ' a name from url1 to url5.
                 Dim ToAppend As String = Replace(keyLastUrlAdded.GetValue(""), "url", "")
                 ToAppend = "url" & IIf(ToAppend = "5", "1", CStr(CInt(ToAppend) + 1))
-                keySerductSQL.SetValue(ToAppend, cbWebServiceURL.Text.ToString)
+                keySerductSQL.SetValue(ToAppend, cbWebServiceURL.Text)
                 keyLastUrlAdded.SetValue("", ToAppend)
 
             End If
@@ -201,7 +198,7 @@ Partial Public Class frmLogin
             ' Lets the wait cursor show before the connect call blocks the UI thread.
             System.Windows.Forms.Application.DoEvents()
 
-            If Not clsCommon.AgoraWebServiceConnect(cbWebServiceURL.Text.ToString) Then
+            If Not clsCommon.AgoraWebServiceConnect(cbWebServiceURL.Text) Then
                 Me.DialogResult = DialogResult.Cancel
                 Me.Cursor = Cursors.Default
                 System.Windows.Forms.Application.DoEvents()

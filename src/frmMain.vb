@@ -75,9 +75,6 @@ Partial Public Class frmMain
     Public Function StartConnection() As Boolean
 
         Try
-            Dim UserID As String = ""
-            Dim Password As String = ""
-
             StartConnection = True
 
             If LoginForm.ShowDialog = Windows.Forms.DialogResult.Cancel Then
@@ -693,7 +690,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub DisplaySQLEditorForm(Optional ByVal DontAdd As Boolean = False)
         Dim frm As frmSQLEditor
-        Dim index As Integer
 
         Try
             frm = New frmSQLEditor(clsCommon)
@@ -703,7 +699,6 @@ Partial Public Class frmMain
 
             ' Make the new window a child of this form before showing it.
             frm.MdiParent = Me
-            index = 0
             If LastUntitledTitle = "" Then
                 frm.Text = clsCommon.poAgora.Culture.TransMes("@SHEET_UNTITLED") & " - 1"
                 LastUntitledTitle = frm.Text
@@ -741,22 +736,17 @@ Partial Public Class frmMain
 
             Dim Item As Windows.Forms.Control
             For Each Item In clsCommon.pSQLEditorFormControls
-                Dim j As String
                 Try
-                    j = LCase(TypeName(Item))
-                    Select Case j
+                    Select Case LCase(TypeName(Item))
 
                         Case "splitcontainer"
                             Select Case whatCtrl
                                 Case "editcontrol"
-                                    Dim oTest As Object = Item
-                                    GetActiveCtrl = oTest.Panel1.Controls.item(0)
+                                    GetActiveCtrl = CType(Item, SplitContainer).Panel1.Controls(0)
 
                                 Case "fpspread"
 
-                                    Dim oTest As Object = Item
-
-                                    GetActiveCtrl = oTest.Panel2.Controls.item(0)
+                                    GetActiveCtrl = CType(Item, SplitContainer).Panel2.Controls(0)
                             End Select
                             ' Leaves after the first SplitContainer even when whatCtrl matched
                             ' neither case.
