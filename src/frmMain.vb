@@ -441,7 +441,7 @@ Partial Public Class frmMain
 
         ClearAllQueryModeCheck()
         Select Case clsCommon.pQueryMode
-            Case clsCommon.pQueryMode.IS_PROMPT
+            Case clsCommon.pQType.IS_PROMPT
                 If clsCommon.pShowHiddenTables = True Then
                     mnuViewQModeIncHidTables.Checked = True
                     MnuViewQM_HiddTables.Checked = True
@@ -449,23 +449,23 @@ Partial Public Class frmMain
                     mnuViewQModeAll.Checked = True
                     MnuViewQM_All.Checked = True
                 End If
-            Case clsCommon.pQueryMode.IS_DATA_LINK
+            Case clsCommon.pQType.IS_DATA_LINK
                 mnuViewQModeDataLink.Checked = True
                 MnuViewQM_DataLink.Checked = True
                 clsCommon.pShowHiddenTables = False
-            Case clsCommon.pQueryMode.IS_DETAIL_REPORT
+            Case clsCommon.pQType.IS_DETAIL_REPORT
                 mnuViewQModeDetRpt.Checked = True
                 MnuViewQM_DetRpt.Checked = True
                 clsCommon.pShowHiddenTables = False
-            Case clsCommon.pQueryMode.IS_SUMMARY_LINK
+            Case clsCommon.pQType.IS_SUMMARY_LINK
                 mnuViewQModeSummLink.Checked = True
                 MnuViewQM_SummLink.Checked = True
                 clsCommon.pShowHiddenTables = False
-            Case clsCommon.pQueryMode.IS_SUMMARY_REPORT
+            Case clsCommon.pQType.IS_SUMMARY_REPORT
                 mnuViewQModeSummRpt.Checked = True
                 MnuViewQM_SummRpt.Checked = True
                 clsCommon.pShowHiddenTables = False
-            Case clsCommon.pQueryMode.IS_TASK
+            Case clsCommon.pQType.IS_TASK
                 mnuViewQModeTask.Checked = True
                 MnuViewQM_Task.Checked = True
                 clsCommon.pShowHiddenTables = False
